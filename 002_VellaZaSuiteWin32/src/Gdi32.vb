@@ -3,7 +3,7 @@ Imports System.Drawing
 Imports System.Windows.Forms
 Imports System.Drawing.Drawing2D
 Imports VellaZa.Suite.Win32.Constants
-Imports VellaZa.Suite.Win32.Structures
+Imports RECT = VellaZa.Suite.Win32.Structures.RECT
 
 ''' <summary>
 ''' Shared wrappers around GDI and text calls. Every method that selects a font or sets a text color

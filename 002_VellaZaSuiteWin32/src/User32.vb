@@ -23,7 +23,7 @@ Public Class User32
         ''' characters plus the terminating null.
         ''' </summary>
         <Runtime.InteropServices.DllImport("USER32.dll")> _
-        Public Shared Function GetWindowText(ByVal hWnd As IntPtr, ByVal lpString As Text.StringBuilder, ByVal nMaxCount As Integer) As Integer
+        Public Shared Function GetWindowText(ByVal hWnd As IntPtr, ByVal lpString As System.Text.StringBuilder, ByVal nMaxCount As Integer) As Integer
         End Function
 
         <Runtime.InteropServices.DllImport("USER32.DLL")> _
@@ -242,7 +242,7 @@ Public Shared Function GetScrollRange(ByVal hWnd As IntPtr, ByVal nBar As Intege
     Public Shared Function WindowText(ByVal Handle As IntPtr) As String
         ' Titles longer than 511 characters come back truncated. An empty title gives an empty
         ' string.
-        Dim buff As New Text.StringBuilder(512)
+        Dim buff As New System.Text.StringBuilder(512)
         Dim lenght As Integer = User32.UnsafeNativeMethods.GetWindowText(Handle, buff, buff.Capacity)
         Return buff.ToString
     End Function

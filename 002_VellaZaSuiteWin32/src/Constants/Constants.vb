@@ -7,13 +7,31 @@ Namespace Constants
     End Enum
 #End Region
 #Region "SetWindowLong Offsets"
-
-
+    Public Enum SetWindowLongOffsets As Integer
+        GWL_WNDPROC = -4
+        GWL_HINSTANCE = -6
+        GWL_ID = -12
+        GWL_STYLE = -16
+        GWL_EXSTYLE = -20
+        GWL_USERDATA = -21
+    End Enum
 #End Region
 
 #Region "Enable Scroll Bar"
-
-
+    Public Enum EnableScrollBarFlags As Integer
+        ESB_ENABLE_BOTH = &H0
+        ESB_DISABLE_LTUP = &H1
+        ESB_DISABLE_RTDN = &H2
+        ESB_DISABLE_BOTH = &H3
+    End Enum
+#End Region
+#Region "Scroll Bar Types"
+    Public Enum ScrollBarTypes As Integer
+        SB_HORZ = 0
+        SB_VERT = 1
+        SB_CTL = 2
+        SB_BOTH = 3
+    End Enum
 #End Region
 
 #Region "Common Control Init Flags"
@@ -56,12 +74,113 @@ Namespace Constants
     End Enum
 #End Region
 #Region "Scroll Bar Info Flags"
-
-
+    Public Enum ScrollBarInfoFlags As Integer
+        SIF_RANGE = &H1
+        SIF_PAGE = &H2
+        SIF_POS = &H4
+        SIF_DISABLENOSCROLL = &H8
+        SIF_TRACKPOS = &H10
+        SIF_ALL = (SIF_RANGE Or SIF_PAGE Or SIF_POS Or SIF_TRACKPOS)
+    End Enum
 #End Region
 #Region "Advanced Window Styles"
-
-
+    Public Enum WindowStyles As Integer
+        WS_OVERLAPPED = &H0
+        WS_POPUP = &H80000000
+        WS_CHILD = &H40000000
+        WS_MINIMIZE = &H20000000
+        WS_VISIBLE = &H10000000
+        WS_DISABLED = &H8000000
+        WS_CLIPSIBLINGS = &H4000000
+        WS_CLIPCHILDREN = &H2000000
+        WS_MAXIMIZE = &H1000000
+        WS_CAPTION = &HC00000
+        WS_BORDER = &H800000
+        WS_DLGFRAME = &H400000
+        WS_VSCROLL = &H200000
+        WS_HSCROLL = &H100000
+        WS_SYSMENU = &H80000
+        WS_THICKFRAME = &H40000
+        WS_MINIMIZEBOX = &H20000
+        WS_MAXIMIZEBOX = &H10000
+    End Enum
+#End Region
+#Region "Hit Test"
+    Public Enum HitTest As Integer
+        HTCLIENT = 1
+        HTCAPTION = 2
+        HTLEFT = 10
+        HTRIGHT = 11
+        HTTOP = 12
+        HTTOPLEFT = 13
+        HTTOPRIGHT = 14
+        HTBOTTOM = 15
+        HTBOTTOMLEFT = 16
+        HTBOTTOMRIGHT = 17
+    End Enum
+#End Region
+#Region "Extended Text Out"
+    Public Enum ETOConsts As Integer
+        ETO_OPAQUE = &H2
+        ETO_CLIPPED = &H4
+        ETO_GLYPH_INDEX = &H10
+        ETO_RTLREADING = &H80
+    End Enum
+#End Region
+#Region "Draw Text Format Flags"
+    Public Enum DrawTextFormatFlags As Integer
+        DT_TOP = &H0
+        DT_LEFT = &H0
+        DT_CENTER = &H1
+        DT_RIGHT = &H2
+        DT_VCENTER = &H4
+        DT_BOTTOM = &H8
+        DT_WORDBREAK = &H10
+        DT_SINGLELINE = &H20
+        DT_EXPANDTABS = &H40
+        DT_NOCLIP = &H100
+        DT_CALCRECT = &H400
+        DT_NOPREFIX = &H800
+        DT_END_ELLIPSIS = &H8000
+    End Enum
+#End Region
+#Region "Message Box Flags"
+    Public Enum MessageBoxFlags As Integer
+        MB_OK = &H0
+        MB_ICONHAND = &H10
+        MB_ICONQUESTION = &H20
+        MB_ICONEXCLAMATION = &H30
+        MB_ICONASTERISK = &H40
+    End Enum
+#End Region
+#Region "Window Messages"
+    Public Enum WindowMessages As Integer
+        WM_PAINT = &HF
+        WM_NCPAINT = &H85
+        WM_NCLBUTTONDOWN = &HA1
+    End Enum
+#End Region
+#Region "Show Window Styles"
+    Public Enum ShowWindowStyles As Integer
+        SW_HIDE = 0
+        SW_SHOWNORMAL = 1
+        SW_SHOWMINIMIZED = 2
+        SW_SHOWMAXIMIZED = 3
+        SW_SHOWNOACTIVATE = 4
+        SW_SHOW = 5
+        SW_MINIMIZE = 6
+        SW_RESTORE = 9
+    End Enum
+#End Region
+#Region "GetDCEx Flags"
+    Public Enum GetDCExFlags As Integer
+        DCX_WINDOW = &H1
+        DCX_CACHE = &H2
+        DCX_CLIPCHILDREN = &H8
+        DCX_CLIPSIBLINGS = &H10
+        DCX_EXCLUDERGN = &H40
+        DCX_INTERSECTRGN = &H80
+    End Enum
 #End Region
 #Region "Common Control Styles"
     ''' <summary>

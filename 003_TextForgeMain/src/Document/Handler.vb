@@ -181,6 +181,19 @@ Friend Class Handler
     End Function
 
     ''' <summary>
+    ''' Reloads the current or specified document from its file, dropping the edits. A document
+    ''' with no file is left as it is.
+    ''' </summary>
+    ''' <param name="document">Optional reference to a document.</param>
+    Friend Shared Sub Revert(Optional ByVal document As Types.Document = Nothing)
+        If document Is Nothing Then document = Current()
+        If document Is Nothing OrElse document.FileName Is Nothing Then Exit Sub
+
+        document.Scintilla.Text = File.Input.FileToString(document.FileName)
+        document.Scintilla.UndoRedo.EmptyUndoBuffer()
+    End Sub
+
+    ''' <summary>
     ''' Saves the current or specified document to the default filename path.  If no default filename
     ''' is specified, attempts to save it under a new name.
     ''' </summary>

@@ -90,6 +90,10 @@ Namespace Forms
             End If
         End Sub
 
+        Private Sub mnuFile_Revert_Click(sender As Object, e As EventArgs) Handles mnuFile_Revert.Click
+            Handler.Revert()
+        End Sub
+
         Private Sub mnuFile_Save_Click(sender As Object, e As EventArgs) Handles mnuFile_Save.Click
             ' New Feature:
             ' Since the MenuStip, it's ontop of everything right?, if the mouse is
@@ -158,7 +162,7 @@ Namespace Forms
         End Sub
 
         Private Sub mnuEdit_Copy_Click(sender As Object, e As EventArgs) Handles mnuEdit_Copy.Click
-            Document.Operations.Cut(Nothing)
+            Document.Operations.Copy(Nothing)
         End Sub
 
         Private Sub mnuEdit_Paste_Click(sender As Object, e As EventArgs) Handles mnuEdit_Paste.Click
@@ -465,7 +469,7 @@ Namespace Forms
             ' Only widths above 2 are stored. Anything smaller, including an empty box, leaves the
             ' previous ColumnWidth setting in place.
             If (i > 2) Then
-                Settings.Main.Document.ColumnWidth = i
+                Common.Settings.Main.Document.ColumnWidth = i
             End If
         End Sub
 
@@ -610,7 +614,7 @@ Namespace Forms
             ' context menu header is then not updated.
             If (DocumentUnderMouse Is Nothing) Then Return
 
-            ctxDocuments_Filename.Text = Path.GetFileName(DocumentUnderMouse.FileName)
+            ctxDocuments_Filename.Text = System.IO.Path.GetFileName(DocumentUnderMouse.FileName)
 
             ' ImageIndex is -1 when the tab has no image, and Images(-1) would throw.
             If (DocumentUnderMouse.TabPage.ImageIndex > -1) Then
@@ -643,7 +647,8 @@ Namespace Forms
             ' to it, so Close is called for every tab.
             Dim keep = DocumentUnderMouse
 
-            For Each page As TabPage In Common.Forms.Main.tabDocuments.TabPages
+            ' A copy is run through, as closing a tab removes it from TabPages.
+            For Each page As TabPage In Common.Forms.Main.tabDocuments.TabPages.Cast(Of TabPage).ToList()
                 doc = CType(page.Tag, Types.Document)
 
                 ' IsNot compares references, so only the exact Document object taken from the tab

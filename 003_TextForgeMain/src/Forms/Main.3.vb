@@ -20,7 +20,7 @@ Partial Class Main
         MessageBox.Show("Any selected text operations will be performed on the contents of the clipboard instead of the currently active document or text selection." + ControlChars.NewLine + ControlChars.NewLine + "Release the Control (Ctrl) key to disable the clipboard mode.", "Clipboard Mode", MessageBoxButtons.OK, MessageBoxIcon.Information)
         ' Key state is re-read here because keys released while the dialog had focus raise no key
         ' events on this form.
-        tssClipboardMode.Visible = My.Computer.Keyboard.ShiftKeyDown
+        tssClipboardMode.Visible = My.Computer.Keyboard.CtrlKeyDown
 
     End Sub
 

@@ -71,7 +71,7 @@ Partial Friend Class Main
     ''' This is Nothing until code assigns it, so every reader must allow for Nothing. It only
     ''' refers to a document and does not own it.
     ''' </summary>
-    Private DocumentUnderMouse As Document
+    Private DocumentUnderMouse As Types.Document
     ''' <summary>
     ''' This starts at zero, so the first comparison against it sees a zero length rather than a
     ''' measured one.

@@ -196,7 +196,12 @@ Namespace Core.Text
 
         Friend Shared Function HexDecode(ByVal text As String) As String
 
+            ' Undoes HexEncode: hex bytes split by spaces and line breaks, "48 69" giving "Hi".
             Dim result As String = ""
+
+            For Each b As String In text.Split(New Char() {" "c, ControlChars.Cr, ControlChars.Lf}, StringSplitOptions.RemoveEmptyEntries)
+                result &= Chr(Convert.ToInt32(b, 16))
+            Next
 
             Return result
 
