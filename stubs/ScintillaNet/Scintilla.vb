@@ -18,6 +18,8 @@ Public Class Scintilla
     Public Shadows Event Paint As PaintEventHandler
 
     Private _eol As String = vbCrLf
+    Private _selectionStart As Integer
+    Private _selectionLength As Integer
 
     Public Sub New()
         WordWrap = False
@@ -80,8 +82,17 @@ Public Class Scintilla
         MyBase.OnTextChanged(e)
     End Sub
 
+    Protected Overrides Sub OnSelectionChanged(ByVal e As EventArgs)
+        _selectionStart = SelectionStart
+        _selectionLength = SelectionLength
+        MyBase.OnSelectionChanged(e)
+    End Sub
+
     Protected Overrides Sub WndProc(ByRef m As Message)
         MyBase.WndProc(m)
+        ' Mono raises no SelectionChanged when code moves the selection, so a move is looked for
+        ' after each message, such as the paint that follows it.
+        If SelectionStart <> _selectionStart OrElse SelectionLength <> _selectionLength Then OnSelectionChanged(EventArgs.Empty)
         If m.Msg = &HF Then
             Using g As Graphics = CreateGraphics()
                 RaiseEvent Paint(Me, New PaintEventArgs(g, ClientRectangle))

@@ -31,9 +31,13 @@ Friend Class Ui
     ''' Clicks the menu item or toolbar button of that name on the main form.
     ''' </summary>
     Friend Shared Sub Click(ByVal main As Forms.Main, ByVal itemName As String)
-        CType(CallByName(main, itemName, CallType.Get), ToolStripItem).PerformClick()
+        Item(main, itemName).PerformClick()
         Pump()
     End Sub
+
+    Friend Shared Function Item(ByVal main As Forms.Main, ByVal itemName As String) As ToolStripItem
+        Return CType(GetType(Forms.Main).GetProperty(itemName, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(main), ToolStripItem)
+    End Function
 
     ''' <summary>
     ''' Lets the form handle its pending messages, such as paints and key presses.
@@ -63,14 +67,14 @@ Friend Class Ui
     End Sub
 
     ''' <summary>
-    ''' Calls answer with the first other form that opens while the caller waits in a modal call.
+    ''' Calls answer with the first modal form that opens while the caller waits in a modal call.
     ''' </summary>
     Friend Shared Sub WhenDialogOpens(ByVal answer As Action(Of Form))
         Dim known As New List(Of Form)(Application.OpenForms.Cast(Of Form))
         Dim timer As New Timer With {.Interval = 50}
         AddHandler timer.Tick, Sub()
                                    For Each f As Form In Application.OpenForms
-                                       If Not known.Contains(f) AndAlso f.Visible Then
+                                       If Not known.Contains(f) AndAlso f.Visible AndAlso f.Modal Then
                                            timer.Dispose()
                                            answer(f)
                                            Return
@@ -103,11 +107,15 @@ Friend Class Ui
         Return Function() seen
     End Function
 
-    Friend Shared Function TempFile(ByVal name As String, ByVal text As String) As String
+    ''' <summary>
+    ''' A file of that name in a new temporary folder, holding text, or not written when text is
+    ''' Nothing.
+    ''' </summary>
+    Friend Shared Function TempFile(ByVal name As String, Optional ByVal text As String = Nothing) As String
         Dim folder As String = Path.Combine(Path.GetTempPath(), "textForge.tests", Guid.NewGuid().ToString("N"))
         Directory.CreateDirectory(folder)
         Dim file As String = Path.Combine(folder, name)
-        IO.File.WriteAllText(file, text)
+        If text IsNot Nothing Then IO.File.WriteAllText(file, text)
         Return file
     End Function
 
