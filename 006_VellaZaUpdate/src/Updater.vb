@@ -33,7 +33,7 @@ Public Class Updater
 
             ' Versions such as "1.0." are compared without their trailing dots.
             If New Version(newest.TrimEnd("."c)) > New Version(_version.TrimEnd("."c)) Then
-                MessageBox.Show(_owner, "A newer version of " & _productName & " is available: version " & newest & "." & vbNewLine & vbNewLine & "You have version " & _version & ".", "Check For Update", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                MessageBox.Show(_owner, "A newer version of " & _productName & " is available: version " & newest & "." & vbNewLine & vbNewLine & "You have version " & _version.TrimEnd("."c) & ".", "Check For Update", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 MessageBox.Show(_owner, "You have the newest version of " & _productName & ".", "Check For Update", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If

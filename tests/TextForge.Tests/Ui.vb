@@ -16,8 +16,9 @@ Friend Class Ui
         Common.Settings.Main = New Types.Settings
         Dim main As New Forms.Main
         main.Show()
-        main.Activate()
         Pump()
+        ' With no window manager under Xvfb, the X server gives the window the keyboard.
+        Keys("windowfocus", main.Handle.ToString())
         Return main
     End Function
 
@@ -54,6 +55,16 @@ Friend Class Ui
     ''' </summary>
     Friend Shared Sub Keys(ByVal ParamArray xdotoolArguments() As String)
         Process.Start(New ProcessStartInfo("xdotool", String.Join(" ", xdotoolArguments)) With {.UseShellExecute = False}).WaitForExit()
+        Pump()
+    End Sub
+
+    ''' <summary>
+    ''' Hands a shortcut key from the editor to the form, as the message loop does with a key press;
+    ''' Application.DoEvents, which the tests pump with, skips that step.
+    ''' </summary>
+    Friend Shared Sub Shortcut(ByVal main As Forms.Main, ByVal keyData As System.Windows.Forms.Keys)
+        Dim m As Message = Message.Create(Editor.Handle, &H100, IntPtr.Zero, IntPtr.Zero)
+        GetType(Form).GetMethod("ProcessCmdKey", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(main, New Object() {m, keyData})
         Pump()
     End Sub
 

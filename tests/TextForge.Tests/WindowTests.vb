@@ -39,6 +39,12 @@ Public Class WindowTests
 
             Assert.Equal(Keys.Control Or Keys.D1, second.MenuItem.ShortcutKeys)
             Assert.Equal(Keys.Control Or Keys.D2, third.MenuItem.ShortcutKeys)
+
+            ' The keys switch documents as they are numbered now.
+            Ui.Shortcut(main, Keys.Control Or Keys.D1)
+            Assert.Same(second, Document.Handler.Current)
+            Ui.Shortcut(main, Keys.Control Or Keys.D2)
+            Assert.Same(third, Document.Handler.Current)
         End Using
     End Sub
 

@@ -129,6 +129,8 @@ Friend Class Handler
         RemoveHandler document.MenuItem.Click, AddressOf mnuWindow_Click
         ' remove menu item for document.
         Common.Forms.Main.mnuWindow.DropDownItems.Remove(document.MenuItem)
+        ' Mono keeps a removed item's shortcut in force, so it is cleared.
+        document.MenuItem.ShortcutKeys = Keys.None
 
         ' remove the scintilla editor control.
         document.TabPage.Controls.Remove(document.Scintilla)
@@ -348,7 +350,9 @@ Friend Class Handler
         Common.Forms.Main.tabDocuments.TabPages.Add(document.TabPage)
 
         ' setup the new window menu item.
-        document.MenuItem = New ToolStripMenuItem(document.TabPage.Text) With {.Tag = document}
+        ' It is added with a shortcut, as Mono only takes up the shortcuts of items added with one;
+        ' RecalculateKeyboardShortcuts then sets the right one.
+        document.MenuItem = New ToolStripMenuItem(document.TabPage.Text) With {.Tag = document, .ShortcutKeys = Keys.Control Or Keys.D9}
         ' The item is added before renumbering, so the new document gets the next free Ctrl+digit.
         Common.Forms.Main.mnuWindow.DropDownItems.Add(document.MenuItem)
         RecalculateKeyboardShortcuts()
