@@ -102,6 +102,12 @@ Public Class TextTests
             Ui.Keys("keydown", "ctrl")
             Try
                 Assert.True(main.tssClipboardMode.Visible)
+                ' Its label explains the mode, and stays while Ctrl is held.
+                Dim message = Ui.WhenMessageBoxOpens()
+                Ui.Click(main, "tssClipboardMode")
+                Assert.StartsWith("Clipboard Mode: ", message())
+                Assert.True(main.tssClipboardMode.Visible)
+                Ui.Editor.Focus()
                 Ui.Click(main, "mnuText_Casing_Upper")
             Finally
                 Ui.Keys("keyup", "ctrl")
