@@ -98,8 +98,7 @@ Partial Class About
         'About
         '
         Me.AcceptButton = Me.btnClose
-        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
-        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
         Me.CancelButton = Me.btnClose
         Me.ClientSize = New System.Drawing.Size(440, 292)
         Me.Controls.Add(Me.picProduct)
