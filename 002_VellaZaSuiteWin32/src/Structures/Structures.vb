@@ -48,7 +48,7 @@ Namespace Structures
     <StructLayout(LayoutKind.Sequential)> _
     Public Structure FLASHWINDOWEX
         Public cbSize As Integer
-        Public hwnd As Integer
+        Public hwnd As IntPtr
         Public dwFlags As Integer
         Public uCount As Integer
         Public dwTimeout As Integer
