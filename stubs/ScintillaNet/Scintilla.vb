@@ -56,7 +56,7 @@ Public Class Scintilla
             ElseIf value.Contains(vbCr) Then
                 _eol = vbCr
             End If
-            MyBase.Text = ToControl(value)
+            UndoRedo.Change(Sub() SetBaseText(ToControl(value)))
         End Set
     End Property
 
@@ -80,6 +80,16 @@ Public Class Scintilla
     Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
         UndoRedo?.Record()
         MyBase.OnTextChanged(e)
+    End Sub
+
+    ''' <summary>
+    ''' Ctrl+Z and Ctrl+Y run this control's undo history; the text box's own undo never runs.
+    ''' </summary>
+    Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
+        If e.KeyData = (Keys.Control Or Keys.Z) Then UndoRedo.Undo()
+        If e.KeyData = (Keys.Control Or Keys.Y) Then UndoRedo.Redo()
+        e.Handled = e.KeyData = (Keys.Control Or Keys.Z) OrElse e.KeyData = (Keys.Control Or Keys.Y)
+        MyBase.OnKeyDown(e)
     End Sub
 
     Protected Overrides Sub OnSelectionChanged(ByVal e As EventArgs)
@@ -125,7 +135,7 @@ Public Class Selection
         Set(ByVal value As String)
             Dim start As Integer = _owner.SelectionStart
             Dim inner As String = Scintilla.ToControl(value)
-            _owner.SelectedText = inner
+            _owner.UndoRedo.Change(Sub() _owner.SelectedText = inner)
             _owner.Select(start, inner.Length)
         End Set
     End Property
@@ -210,14 +220,14 @@ Public Class Caret
 End Class
 
 ''' <summary>
-''' The undo history: each change of the text is one step.
+''' The undo history: each change of the text, and each setting of it by code, is one step.
 ''' </summary>
 Public Class UndoRedo
     Private ReadOnly _owner As Scintilla
     Private ReadOnly _undo As New Stack(Of String)
     Private ReadOnly _redo As New Stack(Of String)
     Private _last As String = ""
-    Private _restoring As Boolean
+    Private _paused As Boolean
 
     Friend Sub New(ByVal owner As Scintilla)
         _owner = owner
@@ -254,7 +264,7 @@ Public Class UndoRedo
     ''' </summary>
     Friend Sub Record()
         Dim current As String = _owner.GetBaseText()
-        If _restoring OrElse current = _last Then Return
+        If _paused OrElse current = _last Then Return
         _undo.Push(_last)
         _redo.Clear()
         _last = current
@@ -263,11 +273,25 @@ Public Class UndoRedo
     Private Sub Restore(ByVal from As Stack(Of String), ByVal [to] As Stack(Of String))
         [to].Push(_last)
         _last = from.Pop()
-        _restoring = True
+        Pause(Sub() _owner.SetBaseText(_last))
+    End Sub
+
+    ''' <summary>
+    ''' Makes a change by code one undo step, also when it leaves the text as it was.
+    ''' </summary>
+    Friend Sub Change(ByVal apply As Action)
+        _undo.Push(_last)
+        _redo.Clear()
+        Pause(apply)
+        _last = _owner.GetBaseText()
+    End Sub
+
+    Private Sub Pause(ByVal apply As Action)
+        _paused = True
         Try
-            _owner.SetBaseText(_last)
+            apply()
         Finally
-            _restoring = False
+            _paused = False
         End Try
     End Sub
 End Class

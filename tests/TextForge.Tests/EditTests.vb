@@ -22,6 +22,26 @@ Public Class EditTests
 
             Ui.Click(main, "mnuEdit_Redo")
             Assert.Equal("a", Ui.Editor.Text)
+
+            ' A text job that changes nothing is still one step of its own.
+            Ui.Click(main, "mnuText_Casing_Lower")
+            Ui.Click(main, "mnuEdit_Undo")
+            Assert.Equal("a", Ui.Editor.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CtrlZAndCtrlYInTheEditorUndoAndRedo()
+        Using main = Ui.Start()
+            Ui.Editor.Focus()
+            Ui.Keys("type", "--delay", "20", "one")
+            Ui.Keys("key", "Return")
+            Ui.Keys("type", "--delay", "20", "two")
+
+            Ui.Keys("key", "ctrl+z")
+            Assert.Equal("one" & vbCrLf & "tw", Ui.Editor.Text)
+            Ui.Keys("key", "ctrl+y")
+            Assert.Equal("one" & vbCrLf & "two", Ui.Editor.Text)
         End Using
     End Sub
 

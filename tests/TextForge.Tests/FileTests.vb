@@ -48,7 +48,7 @@ Public Class FileTests
         Dim file As String = Ui.TempFile("saved.txt")
         Using main = Ui.Start()
             Ui.Editor.Text = "typed"
-            Ui.WhenSaveDialogOpens(file)
+            Ui.WhenFileDialogOpens(file)
             Ui.Click(main, "mnuFile_Save")
 
             Assert.Equal("typed", IO.File.ReadAllText(file))
@@ -65,7 +65,7 @@ Public Class FileTests
     <Fact>
     Public Sub SaveToAFolderThatIsMissingShowsTheError()
         Using main = Ui.Start()
-            Ui.WhenSaveDialogOpens(Path.Combine(Path.GetDirectoryName(Ui.TempFile("x")), "missing", "a.txt"))
+            Ui.WhenFileDialogOpens(Path.Combine(Path.GetDirectoryName(Ui.TempFile("x")), "missing", "a.txt"))
             Ui.Click(main, "mnuFile_Save")
 
             Assert.Equal("There was an error saving the document to disk.", main.tssGeneral.Text)
@@ -79,7 +79,7 @@ Public Class FileTests
         Using main = Ui.Start()
             Document.Handler.Load(file)
             Ui.Editor.Text = "changed"
-            Ui.WhenSaveDialogOpens(renamed)
+            Ui.WhenFileDialogOpens(renamed)
             Ui.Click(main, "mnuFile_SaveAs")
 
             Assert.Equal("changed", IO.File.ReadAllText(renamed))
@@ -95,7 +95,7 @@ Public Class FileTests
         Using main = Ui.Start()
             Document.Handler.Load(file)
             Ui.Editor.Text = "edited"
-            Ui.WhenSaveDialogOpens(copy)
+            Ui.WhenFileDialogOpens(copy)
             Ui.Click(main, "mnuFile_SaveCopy")
 
             Assert.Equal("edited", IO.File.ReadAllText(copy))

@@ -71,6 +71,18 @@ Public Class TextTests
     End Sub
 
     <Fact>
+    Public Sub ATextJobOnAFileWithLfLineBreaksKeepsItsLines()
+        Dim file As String = Ui.TempFile("fruit.txt", "banana" & vbLf & "apple" & vbLf & "cherry" & vbLf & "apple" & vbLf)
+        Using main = Ui.Start()
+            Ui.WhenFileDialogOpens(file, "Open")
+            Ui.Click(main, "mnuFile_Open")
+            Ui.Click(main, "mnuText_Sorting_Ascending")
+
+            Assert.Equal("apple" & NL & "apple" & NL & "banana" & NL & "cherry", Ui.Editor.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ATextJobActsOnTheSelectionWhenThereIsOne()
         Using main = Ui.Start()
             Ui.Editor.Text = "abc" & NL & "def"

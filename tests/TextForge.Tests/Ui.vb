@@ -96,12 +96,12 @@ Friend Class Ui
     End Sub
 
     ''' <summary>
-    ''' Answers the next save dialog with that file name.
+    ''' Answers the next save dialog, or the open dialog when button is "Open", with that file name.
     ''' </summary>
-    Friend Shared Sub WhenSaveDialogOpens(ByVal fileName As String)
+    Friend Shared Sub WhenFileDialogOpens(ByVal fileName As String, Optional ByVal button As String = "Save")
         WhenDialogOpens(Sub(f)
                             f.Controls.OfType(Of ComboBox).Last(Function(c) c.GetType() Is GetType(ComboBox)).Text = fileName
-                            f.Controls.OfType(Of Button).First(Function(b) b.Text = "Save").PerformClick()
+                            f.Controls.OfType(Of Button).First(Function(b) b.Text = button).PerformClick()
                         End Sub)
     End Sub
 

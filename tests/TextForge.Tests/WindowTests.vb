@@ -75,6 +75,19 @@ Public Class WindowTests
     End Sub
 
     <Fact>
+    Public Sub OpenContainingFolderOfANewDocumentDoesNothing()
+        Using main = Ui.Start()
+            Ui.Click(main, "mnuFile_New")
+
+            Ui.MouseDownOnTab(main, 1, MouseButtons.Right)
+            Ui.Click(main, "ctxDocuments_OpenContainingFolder")
+
+            Assert.True(main.Visible)
+            Assert.Equal(2, main.tabDocuments.TabPages.Count)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AMiddleClickClosesTheTab()
         Using main = Ui.Start()
             Dim first = Document.Handler.Current

@@ -78,13 +78,11 @@ Namespace Core
             If text Is Nothing Then Return Nothing
 
             ' Split
-            Dim lines() As String = text.Split(ControlChars.Cr)
+            Dim lines() As String = text.Split({vbCrLf, vbCr, vbLf}, StringSplitOptions.None)
 
             ' Remove any line breaks that confuse the ability to measure the longest line
             For c As Integer = 0 To lines.Length - 1
 
-                ' Splitting on Cr leaves the Lf of a CRLF pair at the start of the next line, so
-                ' "a" CrLf "bc" becomes "a" and "bc" after this step.
                 lines(c) = lines(c).Replace(ControlChars.Cr, "")
                 lines(c) = lines(c).Replace(ControlChars.Lf, "")
 

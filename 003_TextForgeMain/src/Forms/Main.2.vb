@@ -674,7 +674,7 @@ Namespace Forms
 
         Private Sub ctxDocuments_OpenContainingFolder_Click(sender As Object, e As EventArgs) Handles ctxDocuments_OpenContainingFolder.Click
             ' OrElse stops FilePath from being read when no document is under the mouse.
-            If (DocumentUnderMouse Is Nothing OrElse DocumentUnderMouse.FilePath.Length <= 0) Then Return
+            If (DocumentUnderMouse Is Nothing OrElse String.IsNullOrEmpty(DocumentUnderMouse.FilePath)) Then Return
 
             Try
                 ' Given a folder path, Process.Start opens it through the shell. Any failure ends
