@@ -20,4 +20,17 @@ Public Class StartTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub EachToolbarButtonLiesInItsStripClearOfTheOthers()
+        Using main = Ui.Start()
+            For Each strip As ToolStrip In {main.tbrFile, main.tbrText}
+                Dim buttons = strip.Items.OfType(Of ToolStripButton)().ToList()
+                For Each button In buttons
+                    Assert.True(strip.ClientRectangle.Contains(button.Bounds), button.Name & " " & button.Bounds.ToString())
+                    Assert.DoesNotContain(buttons, Function(other) other IsNot button AndAlso other.Bounds.IntersectsWith(button.Bounds))
+                Next
+            Next
+        End Using
+    End Sub
+
 End Class

@@ -41,6 +41,10 @@ Namespace Forms
             tbrText.Location = New Point(tbrFile.Right, MenuStrip.Height)
             tbrScheme.Location = New Point(tbrText.Right, MenuStrip.Height)
             tbrDocument.Location = New Point(tbrScheme.Right, MenuStrip.Height)
+            ' Under Mono, the strips' first layout leaves the buttons that did not fit in it over
+            ' the others, with no overflow button; a new layout puts each in its place.
+            tbrFile.PerformLayout()
+            tbrText.PerformLayout()
 
             ' populate the tabs control image list
 
