@@ -78,17 +78,8 @@ Namespace Core
             If text Is Nothing Then Return Nothing
 
             ' Split
-            Dim lines() As String = text.Split({vbCrLf, vbCr, vbLf}, StringSplitOptions.None)
-
-            ' Remove any line breaks that confuse the ability to measure the longest line
-            For c As Integer = 0 To lines.Length - 1
-
-                lines(c) = lines(c).Replace(ControlChars.Cr, "")
-                lines(c) = lines(c).Replace(ControlChars.Lf, "")
-
-            Next
-
-            Return lines
+            ' A CRLF is one break; no line keeps a CR or LF to upset measuring the longest line.
+            Return text.Split({vbCrLf, vbCr, vbLf}, StringSplitOptions.None)
 
         End Function
 
