@@ -86,9 +86,14 @@ Public Class Scintilla
     ''' Ctrl+Z and Ctrl+Y run this control's undo history; the text box's own undo never runs.
     ''' </summary>
     Protected Overrides Sub OnKeyDown(ByVal e As KeyEventArgs)
-        If e.KeyData = (Keys.Control Or Keys.Z) Then UndoRedo.Undo()
-        If e.KeyData = (Keys.Control Or Keys.Y) Then UndoRedo.Redo()
-        e.Handled = e.KeyData = (Keys.Control Or Keys.Z) OrElse e.KeyData = (Keys.Control Or Keys.Y)
+        Select Case e.KeyData
+            Case Keys.Control Or Keys.Z
+                UndoRedo.Undo()
+                e.Handled = True
+            Case Keys.Control Or Keys.Y
+                UndoRedo.Redo()
+                e.Handled = True
+        End Select
         MyBase.OnKeyDown(e)
     End Sub
 
