@@ -20,9 +20,9 @@ namespace VellaZa.Suite.Core
             // A null list throws here.
             foreach (object obj in array)
             {
-                // On object values == compares references, so two separately boxed value types
-                // never match and equal but distinct strings do not match.
-                if (obj == item)
+                // Equals compares values, so a boxed value type or an equal but distinct string
+                // matches too.
+                if (object.Equals(obj, item))
                 {
                     return i;
                 }

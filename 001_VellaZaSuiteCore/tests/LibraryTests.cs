@@ -39,6 +39,8 @@ namespace VellaZa.Suite.Core.Tests
             object item = "b";
             Assert.Equal(1, List.GetIndexOfItem(new List<object> { "a", item }, item));
             Assert.Equal(-1, List.GetIndexOfItem(new List<object> { "a" }, item));
+            Assert.Equal(1, List.GetIndexOfItem(new List<int> { 1, 2 }, 2));
+            Assert.Equal(0, List.GetIndexOfItem(new List<string> { new string('b', 1) }, item));
         }
     }
 

@@ -612,6 +612,7 @@ Public Class Gdi32
         If ClientOnly Then PrintFlags = 1
         User32.UnsafeNativeMethods.PrintWindow(ctl.Handle, hdc, PrintFlags)
         ctlgfx.ReleaseHdc(hdc)
+        ctlgfx.Dispose()
         Return ctlBitmap
     End Function
 
@@ -619,10 +620,10 @@ Public Class Gdi32
     ''' Converts the control to an Bitmap image that includes a title bar (for forms), scroll bars (if present and required) and borders.
     ''' </summary>
     ''' <param name="ctl">The control to be converted.</param>
-    ''' <param name="Flags">The drawing options passed with the print message.</param>
+    ''' <param name="Flags">The drawing options passed with the print message. The default, 6, draws the non-client area (2) and the client area (4).</param>
     ''' <returns>A Bitmap of the specifed window that includes it's borders</returns>
     ''' <remarks>FromImage required IDisposable. This control is only for Win2000 and earlier. For WinXP use WindowToImageXP for higher quality and support for anti aliasing</remarks>
-    Public Shared Function WindowToImage(ByVal ctl As System.Windows.Forms.Control, Optional ByVal Flags As Integer = 4) As System.Drawing.Image
+    Public Shared Function WindowToImage(ByVal ctl As System.Windows.Forms.Control, Optional ByVal Flags As Integer = 6) As System.Drawing.Image
         'output to bitmap
         Dim ctlBitmap As New Bitmap(ctl.Width, ctl.Height)
         Dim ctlgfx As System.Drawing.Graphics = System.Drawing.Graphics.FromImage(ctlBitmap)
@@ -635,6 +636,7 @@ Public Class Gdi32
         ' SendMessage returns only after the control has drawn into hdc, so releasing the HDC here
         ' comes after the drawing.
         ctlgfx.ReleaseHdc(hdc)
+        ctlgfx.Dispose()
 
         ' Return the form image.
         Return ctlBitmap

@@ -9,7 +9,7 @@ Public Class Kernel32
 
         Declare Sub ZeroMemory Lib "kernel32.dll" Alias "RtlZeroMemory" (ByVal Destination As String, ByVal Length As Integer)
         Declare Auto Function GetShortPathName Lib "kernel32.dll" (ByVal lpszLongPath As String, ByVal lpszShortPath As String, ByVal cchBuffer As Integer) As Integer
-        Declare Auto Function CreateMutex Lib "kernel32.dll" Alias "CreateMutexA" (ByVal lpMutexAttributes As Long, ByVal bInitialOwner As Integer, ByVal lpName As String) As Integer
+        Declare Auto Function CreateMutex Lib "kernel32.dll" (ByVal lpMutexAttributes As IntPtr, ByVal bInitialOwner As Integer, ByVal lpName As String) As IntPtr
 
         <DllImport("KERNEL32", EntryPoint:="Sleep")> _
         Public Shared Sub Sleep(ByVal dwMilliseconds As Integer)
@@ -26,7 +26,7 @@ Public Class Kernel32
         End Function
 
         <DllImport("KERNEL32", EntryPoint:="GetVolumeInformation")> _
-        Public Shared Function GetVolumeInformation(ByVal strPathName As String, ByVal strVolumeNameBuffer As System.Text.StringBuilder, ByVal lngVolumeNameSize As Long, ByVal lngVolumeSerialNumber As Long, ByVal lngMaximumComponentLength As Long, ByVal lngFileSystemFlags As Long, ByVal strFileSystemNameBuffer As System.Text.StringBuilder, ByVal lngFileSystemNameSize As Long) As Long
+        Public Shared Function GetVolumeInformation(ByVal strPathName As String, ByVal strVolumeNameBuffer As System.Text.StringBuilder, ByVal lngVolumeNameSize As Integer, ByRef lngVolumeSerialNumber As Integer, ByRef lngMaximumComponentLength As Integer, ByRef lngFileSystemFlags As Integer, ByVal strFileSystemNameBuffer As System.Text.StringBuilder, ByVal lngFileSystemNameSize As Integer) As Integer
         End Function
 
         <DllImport("KERNEL32", EntryPoint:="GetDiskFreeSpaceEx")> _
@@ -44,7 +44,7 @@ Public Class Kernel32
     ''' <returns>Returns the name (if available) that the volume was formatted with. If unable to retrieve volume information, a blank string is returned</returns>
     Public Shared Function GetDriveName(ByVal Drive As String) As String
 
-        Dim bytValueSize, q, lngVolumeSerialNumber, lngFileSystemFlags As Long
+        Dim bytValueSize, q, lngVolumeSerialNumber, lngFileSystemFlags As Integer
         Dim cp2 As System.Text.StringBuilder
         Dim cp1 As New System.Text.StringBuilder(256)
         lngVolumeSerialNumber = 0
@@ -66,7 +66,8 @@ Public Class Kernel32
 
         Dim value As New FreeDiskSpace
 
-        'format drive name
+        'format drive name: "C", "C:" and "C:\" all give "C:\"
+        If Drive.EndsWith(":") Then Drive = Drive & "\"
         If Not Drive.EndsWith(":\") Then Drive = Drive & ":\"
 
         'get free bytes

@@ -249,7 +249,7 @@ Public Shared Function GetScrollRange(ByVal hWnd As IntPtr, ByVal nBar As Intege
     Public Shared Function WindowText(ByVal Control As Control) As String
         Return WindowText(Control.Handle)
     End Function
-    Public Shared Function ClassName(ByVal Handle As String) As String
+    Public Shared Function ClassName(ByVal Handle As IntPtr) As String
         Dim buff As New System.Text.StringBuilder(" ", 255)
         UnsafeNativeMethods.GetClassName(Handle, buff, 255)
         Return buff.ToString

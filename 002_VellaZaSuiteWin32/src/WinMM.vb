@@ -17,11 +17,11 @@ Public Class WinMM
     Public Shared Function PlaySound(ByVal pszSound As String, _
                                  ByVal hmod As Integer, ByVal fdwSound As Integer) As Boolean
     End Function
-    <DllImport("winmm.dll", CharSet:=CharSet.Unicode, SetLastError:=True)> Shared Function waveoutSetVolume(ByVal wDeviceID As Integer, ByVal dwVolumeRight As Integer, ByVal dwVolumeLeft As Integer) As Integer
+    <DllImport("winmm.dll", EntryPoint:="waveOutSetVolume", CharSet:=CharSet.Unicode, SetLastError:=True)> Shared Function waveoutSetVolume(ByVal hwo As IntPtr, ByVal dwVolume As Integer) As Integer
 
     End Function
     <DllImport("winmm.dll", ExactSpelling:=True, CharSet:=CharSet.Ansi, SetLastError:=True)> _
-    Public Shared Overloads Function waveOutGetVolume(ByVal uDeviceID As Integer, ByRef lpdwVolume As Integer) As Long
+    Public Shared Overloads Function waveOutGetVolume(ByVal uDeviceID As Integer, ByRef lpdwVolume As Integer) As Integer
 
     End Function
     ''' <summary>

@@ -49,6 +49,14 @@ Public Class EditTests
     Public Sub CutCopyPasteAndDeleteActOnTheSelection()
         Using main = Ui.Start()
             Ui.Editor.Text = "one two"
+            ' With nothing selected, Copy and Cut leave the clipboard and the text alone.
+            Clipboard.SetText("before")
+            Ui.Editor.Select(2, 0)
+            Ui.Click(main, "mnuEdit_Copy")
+            Ui.Click(main, "mnuEdit_Cut")
+            Assert.Equal("before", Clipboard.GetText())
+            Assert.Equal("one two", Ui.Editor.Text)
+
             Ui.Editor.Select(4, 3)
             Ui.Click(main, "mnuEdit_Copy")
             Assert.Equal("two", Clipboard.GetText())

@@ -57,9 +57,11 @@ Public Class HelpTests
         Dim opened = BrowserLog()
         Using main = Ui.Start()
             Dim about As Forms.About = Nothing
+            Dim imageSize As Size
             Ui.WhenDialogOpens(Sub(f)
                                    about = CType(f, Forms.About)
                                    Assert.Same(about, Common.Forms.About)
+                                   imageSize = about.ProductImage.Size
                                    Dim forum = f.Controls.OfType(Of LinkLabel).First(Function(l) l.Text = "Forum")
                                    GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(forum, {New LinkLabelLinkClickedEventArgs(forum.Links(0))})
                                    f.Controls.OfType(Of Button).First(Function(b) b.Text = "Close").PerformClick()
@@ -72,7 +74,7 @@ Public Class HelpTests
             Assert.Equal("http://software.publisher.example", about.ProductWebsiteText)
             Assert.Equal("20th March, 2009.", about.CompilationDate)
             Assert.Equal("textForge uses the Scintilla component", about.Information)
-            Assert.Equal(New Size(64, 64), about.ProductImage.Size)
+            Assert.Equal(New Size(64, 64), imageSize)
             Assert.Equal({"http://forum.publisher.example"}, opened(1))
             Assert.Null(Common.Forms.About)
             Assert.False(about.Visible)

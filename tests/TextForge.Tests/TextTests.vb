@@ -32,13 +32,13 @@ Public Class TextTests
     <InlineData("mnuText_Conversion_HTML_HtmlEncode", "<a>&", "&lt;a&gt;&amp;")>
     <InlineData("mnuText_Conversion_HTML_HtmlDecode", "&lt;a&gt;&amp;", "<a>&")>
     <InlineData("mnuText_Conversion_HTML_HtmlPathEncode", "a b/c", "a%20b/c")>
-    <InlineData("mnuText_Indentation_Indent", "a" & NL & NL & "b", vbTab & vbTab & "a" & NL & NL & vbTab & vbTab & "b")>
-    <InlineData("mnuText_Indentation_Unindent", vbTab & vbTab & vbTab & "a" & NL & "  b", vbTab & "a" & NL & "b")>
+    <InlineData("mnuText_Indentation_Indent", "a" & NL & NL & "b", vbTab & "a" & NL & NL & vbTab & "b")>
+    <InlineData("mnuText_Indentation_Unindent", vbTab & vbTab & "a" & NL & "  b", vbTab & "a" & NL & "b")>
     <InlineData("mnuText_Ordering_Reverse", "a" & NL & "b" & NL & "c", "c" & NL & "b" & NL & "a")>
     <InlineData("mnuText_Paragraph_JustifyLeft", "   a   b", "a b")>
     <InlineData("mnuText_Paragraph_JustifyRight", "  abc", "       abc")>
     <InlineData("mnuText_Paragraph_JustifyCentre", "ab", "    ab")>
-    <InlineData("mnuText_Paragraph_JustifyFill", "ab cd ef", "ab  cd  ef")>
+    <InlineData("mnuText_Paragraph_JustifyFill", "abcd e" & NL & "abcd e" & NL & "abcd e" & NL & "abcd e", "abcd     e" & NL & "abcd     e" & NL & "abcd     e" & NL & "abcd     e")>
     <InlineData("mnuText_Paragraph_RemoveLinebreaks", "a" & NL & "b", "a b")>
     <InlineData("mnuText_Sorting_Ascending", "b" & NL & "a" & NL & NL & "c", "a" & NL & "b" & NL & "c")>
     <InlineData("mnuText_Sorting_Decending", "b" & NL & "a" & NL & "c", "c" & NL & "b" & NL & "a")>
@@ -167,10 +167,11 @@ Public Class TextTests
     End Sub
 
     <Fact>
-    Public Sub ColumnWidthBelowThreeIsIgnored()
+    Public Sub ColumnWidthBelowThreeOrBeyondAnIntegerIsIgnored()
         Using main = Ui.Start()
             main.tbrDocument_ColumnWidth.Text = "8"
             main.tbrDocument_ColumnWidth.Text = "2"
+            main.tbrDocument_ColumnWidth.Text = "99999999999"
             Ui.Editor.Text = "ab"
             Ui.Click(main, "mnuText_Paragraph_JustifyRight")
 

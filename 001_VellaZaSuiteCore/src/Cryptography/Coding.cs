@@ -104,19 +104,21 @@ namespace VellaZa.Suite.Core.Cryptography
                 return "";
             }
 
-            RijndaelManaged Rijndael = new RijndaelManaged();
+            using (RijndaelManaged Rijndael = new RijndaelManaged())
+            {
+                byte[] plainTextBytes;
 
-            byte[] plainTextBytes;
+                // The key and IV must be lengths Rijndael accepts, or CreateEncryptor throws; the
+                // default mode is CBC with PKCS7 padding.
+                using (ICryptoTransform encryptor = Rijndael.CreateEncryptor(key, iv))
+                {
+                    // UTF-16 bytes are encrypted, so DecryptString must read the result with the
+                    // same encoding.
+                    plainTextBytes = Encoding.Unicode.GetBytes(plainText);
 
-            // The key and IV must be lengths Rijndael accepts, or CreateEncryptor throws; the
-            // default mode is CBC with PKCS7 padding.
-            ICryptoTransform encryptor = Rijndael.CreateEncryptor(key, iv);
-
-            // UTF-16 bytes are encrypted, so DecryptString must read the result with the same
-            // encoding.
-            plainTextBytes = Encoding.Unicode.GetBytes(plainText);
-
-            return System.Convert.ToBase64String(encryptor.TransformFinalBlock(plainTextBytes, 0, plainTextBytes.Length));
+                    return System.Convert.ToBase64String(encryptor.TransformFinalBlock(plainTextBytes, 0, plainTextBytes.Length));
+                }
+            }
         }
 
         /// <summary>
@@ -130,15 +132,17 @@ namespace VellaZa.Suite.Core.Cryptography
         {
             // There is no null or empty check here; a null or non-Base64 string throws from
             // FromBase64String.
-            RijndaelManaged Rijndael = new RijndaelManaged();
+            using (RijndaelManaged Rijndael = new RijndaelManaged())
+            {
+                byte[] encryptedTextBytes;
 
-            byte[] encryptedTextBytes;
+                using (ICryptoTransform decryptor = Rijndael.CreateDecryptor(key, iv))
+                {
+                    encryptedTextBytes = System.Convert.FromBase64String(encryptedText);
 
-            ICryptoTransform decryptor = Rijndael.CreateDecryptor(key, iv);
-
-            encryptedTextBytes = System.Convert.FromBase64String(encryptedText);
-
-            return Encoding.Unicode.GetString(decryptor.TransformFinalBlock(encryptedTextBytes, 0, encryptedTextBytes.Length));
+                    return Encoding.Unicode.GetString(decryptor.TransformFinalBlock(encryptedTextBytes, 0, encryptedTextBytes.Length));
+                }
+            }
         }
     }
 }

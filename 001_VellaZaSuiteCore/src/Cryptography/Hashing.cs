@@ -33,11 +33,14 @@ namespace VellaZa.Suite.Core.Cryptography
 
             try
             {
-                FileStream fs = new System.IO.FileStream(fileName, System.IO.FileMode.Open, System.IO.FileAccess.Read);
-                MD5CryptoServiceProvider md5 = new MD5CryptoServiceProvider();
-                byte[] data = md5.ComputeHash(fs);
+                byte[] data;
 
-                fs.Close();
+                // The file is closed even when reading it throws.
+                using (FileStream fs = new System.IO.FileStream(fileName, System.IO.FileMode.Open, System.IO.FileAccess.Read))
+                {
+                    MD5CryptoServiceProvider md5 = new MD5CryptoServiceProvider();
+                    data = md5.ComputeHash(fs);
+                }
 
                 // Format and remove hyphens.
                 string temp = BitConverter.ToString(data);
@@ -130,15 +133,14 @@ namespace VellaZa.Suite.Core.Cryptography
 
             try
             {
-                // FileShare.Read lets other readers open the file while it is being hashed; 16384
-                // is the read buffer size in bytes.
-                FileStream fileStream = new FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.Read, 16384);
-
                 SHA1CryptoServiceProvider sha1 = new SHA1CryptoServiceProvider();
 
-                sha1.ComputeHash(fileStream);
-
-                fileStream.Close();
+                // FileShare.Read lets other readers open the file while it is being hashed; 16384
+                // is the read buffer size in bytes. The file is closed even when reading it throws.
+                using (FileStream fileStream = new FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.Read, 16384))
+                {
+                    sha1.ComputeHash(fileStream);
+                }
 
                 // Hash holds the result of the last ComputeHash call on this instance.
                 byte[] hash = sha1.Hash;
@@ -229,13 +231,12 @@ namespace VellaZa.Suite.Core.Cryptography
 
             try
             {
-                FileStream fileStream = new FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.Read, 16384);
-
                 SHA256Managed sha256 = new SHA256Managed();
 
-                sha256.ComputeHash(fileStream);
-
-                fileStream.Close();
+                using (FileStream fileStream = new FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.Read, 16384))
+                {
+                    sha256.ComputeHash(fileStream);
+                }
 
                 byte[] hash = sha256.Hash;
 
@@ -278,13 +279,12 @@ namespace VellaZa.Suite.Core.Cryptography
 
             try
             {
-                FileStream fileStream = new FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.Read, 16384);
-
                 SHA384Managed sha384 = new SHA384Managed();
 
-                sha384.ComputeHash(fileStream);
-
-                fileStream.Close();
+                using (FileStream fileStream = new FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.Read, 16384))
+                {
+                    sha384.ComputeHash(fileStream);
+                }
 
                 byte[] hash = sha384.Hash;
 
@@ -327,13 +327,12 @@ namespace VellaZa.Suite.Core.Cryptography
 
             try
             {
-                FileStream fileStream = new FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.Read, 16384);
-
                 SHA512Managed sha512 = new SHA512Managed();
 
-                sha512.ComputeHash(fileStream);
-
-                fileStream.Close();
+                using (FileStream fileStream = new FileStream(fileName, FileMode.Open, FileAccess.Read, FileShare.Read, 16384))
+                {
+                    sha512.ComputeHash(fileStream);
+                }
 
                 byte[] hash = sha512.Hash;
 
@@ -422,16 +421,13 @@ namespace VellaZa.Suite.Core.Cryptography
                 // Any failure, including a missing or locked file, gives null.
                 try
                 {
-                    System.IO.FileStream st = new System.IO.FileStream(fileName,
-                                                                       System.IO.FileMode.Open,
-                                                                       System.IO.FileAccess.Read,
-                                                                       System.IO.FileShare.Read);
-
-                    string value = CRC(st);
-
-                    st.Close();
-
-                    return value;
+                    using (System.IO.FileStream st = new System.IO.FileStream(fileName,
+                                                                              System.IO.FileMode.Open,
+                                                                              System.IO.FileAccess.Read,
+                                                                              System.IO.FileShare.Read))
+                    {
+                        return CRC(st);
+                    }
                 }
                 catch (Exception)
                 {
@@ -484,17 +480,16 @@ namespace VellaZa.Suite.Core.Cryptography
                     System.IO.BufferedStream b = new System.IO.BufferedStream(st);
                     for (i = beginPosition; i <= (len - 1); i++)
                     {
-                        // ReadByte gives -1 at the end of the stream; ToByte then throws, the
-                        // catch ends the loop, and the bytes read so far are hashed.
+                        // ReadByte gives -1 at the end of the stream; ToByte then throws, and the
+                        // error, like a read error, reaches the caller instead of a partial CRC.
                         c = System.Convert.ToByte(b.ReadByte());
                         crcValue = (crcValue >> 8) ^ crcLookup[(crcValue & 0xFF) ^ c];
                     }
                 }
-                catch (Exception)
+                finally
                 {
+                    st.Position = origPos;
                 }
-
-                st.Position = origPos;
 
                 // "X8" pads to eight hex digits; an empty input gives "00000000", since all ones
                 // XOR all ones is zero.

@@ -6,11 +6,14 @@ Namespace Common
         Friend Shared About As TextForge.Main.Forms.About
 
         ''' <summary>
-        ''' A new About form is created on every call and shown modal over Main.
+        ''' A new About form is created on every call, shown modal over Main and disposed once
+        ''' closed.
         ''' </summary>
         Friend Shared Sub ShowAbout()
             About = New TextForge.Main.Forms.About
-            About.ShowDialog(Main)
+            Using About
+                About.ShowDialog(Main)
+            End Using
         End Sub
 
     End Class

@@ -3,6 +3,12 @@ Namespace Core
     Friend Class Engine
 
         ''' <summary>
+        ''' Whether the last read of Text took the clipboard, so that the result is written back
+        ''' there, and not to the document, however Ctrl is held meanwhile.
+        ''' </summary>
+        Private Shared _clipboardMode As Boolean
+
+        ''' <summary>
         ''' Holding Ctrl makes text operations use the clipboard instead of the document, and
         ''' otherwise the selection or, if nothing is selected, the whole document.
         ''' </summary>
@@ -11,7 +17,9 @@ Namespace Core
 
                 Dim t As String
 
-                If My.Computer.Keyboard.CtrlKeyDown AndAlso Clipboard.ContainsText(TextDataFormat.Text) Then
+                _clipboardMode = My.Computer.Keyboard.CtrlKeyDown AndAlso Clipboard.ContainsText(TextDataFormat.Text)
+
+                If _clipboardMode Then
 
                     Try
                         t = Clipboard.GetText(TextDataFormat.Text)
@@ -39,9 +47,8 @@ Namespace Core
 
             Set(value As String)
 
-                ' Ctrl is checked again when setting, so releasing it after reading sends the
-                ' result to the document.
-                If My.Computer.Keyboard.CtrlKeyDown Then
+                ' The result goes back where the last read took the text from.
+                If _clipboardMode Then
 
                     Try
                         Clipboard.SetText(value, TextDataFormat.Text)
@@ -85,7 +92,7 @@ Namespace Core
 
         Friend Shared Function GetLongestLine(lines() As String) As Integer
 
-            If Text Is Nothing Then Return 0
+            If lines Is Nothing Then Return 0
 
             Dim l As Integer
 

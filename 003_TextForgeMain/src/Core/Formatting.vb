@@ -58,8 +58,8 @@ Class Formatting
 
         Next
 
-        ' Drops the CRLF appended after the last line.
-        If newLine.Length > 2 Then newLine = newLine.Substring(0, newLine.Length - 2)
+        ' Drops the CRLF appended after the last line, even when that line is empty.
+        If newLine.Length >= 2 Then newLine = newLine.Substring(0, newLine.Length - 2)
 
         Return newLine
 
@@ -93,7 +93,7 @@ Class Formatting
 
         Next
 
-        If newLine.Length > 2 Then newLine = newLine.Substring(0, newLine.Length - 2)
+        If newLine.Length >= 2 Then newLine = newLine.Substring(0, newLine.Length - 2)
 
         Return newLine
 
@@ -131,7 +131,7 @@ Class Formatting
 
         Next
 
-        If newLine.Length > 2 Then newLine = newLine.Substring(0, newLine.Length - 2)
+        If newLine.Length >= 2 Then newLine = newLine.Substring(0, newLine.Length - 2)
 
         Return newLine
 
@@ -155,6 +155,7 @@ Class Formatting
             line = l
 
             loopExit = 0
+            failCount = 0
 
             If line.Length > 2 AndAlso ShouldJustifyFill(line) Then
 
@@ -187,7 +188,7 @@ Class Formatting
 
         Next
 
-        If newLine.Length > 2 Then newLine = newLine.Substring(0, newLine.Length - 2)
+        If newLine.Length >= 2 Then newLine = newLine.Substring(0, newLine.Length - 2)
 
         Return newLine
 
@@ -209,14 +210,13 @@ Class Formatting
         Dim line As String = ""
         Dim pad As String = ""
 
-        ' The indent is TabWidth characters long either way, so in tab mode it is TabWidth tab
-        ' characters, not one.
+        ' The indent is TabWidth spaces, or in tab mode one tab character.
         If Main.Common.Settings.Main.Document.TabIsSpaces Then
             'Spaces
             pad = pad.PadLeft(Main.Common.Settings.Main.Document.TabWidth)
         Else
             'Tabs
-            pad = pad.PadLeft(Main.Common.Settings.Main.Document.TabWidth, vbTab.Chars(0))
+            pad = vbTab
         End If
 
         For Each l As String In lines
@@ -232,7 +232,7 @@ Class Formatting
 
         Next
 
-        If newLine.Length > 2 Then newLine = newLine.Substring(0, newLine.Length - 2)
+        If newLine.Length >= 2 Then newLine = newLine.Substring(0, newLine.Length - 2)
 
         Return newLine
 
@@ -258,8 +258,8 @@ Class Formatting
 
             line = l
 
-            ' Only the kind of character that starts the line is removed, up to TabWidth of it.
-            ' With TabWidth 4, " " & vbTab & "x" loses just the space.
+            ' Only the kind of character that starts the line is removed, up to TabWidth spaces or
+            ' one tab. With TabWidth 4, " " & vbTab & "x" loses just the space.
             If line.StartsWith(" ") Then
                 char2Remove = " "
             ElseIf line.StartsWith(vbTab) Then
@@ -272,6 +272,7 @@ Class Formatting
                 If char2Remove IsNot Nothing Then
                     If line.StartsWith(char2Remove) Then
                         If line.Length > 0 Then line = line.Substring(1)
+                        If char2Remove = vbTab Then Exit For
                     Else
                         line = line
                     End If
@@ -285,7 +286,7 @@ Class Formatting
 
         Next
 
-        If newLine.Length > 2 Then newLine = newLine.Substring(0, newLine.Length - 2)
+        If newLine.Length >= 2 Then newLine = newLine.Substring(0, newLine.Length - 2)
 
         Return newLine
 
@@ -338,7 +339,7 @@ Class Formatting
 
         Next
 
-        If newText.Length > 2 Then newText = newText.Substring(0, newText.Length - 2)
+        If newText.Length >= 2 Then newText = newText.Substring(0, newText.Length - 2)
 
         Return newText
 

@@ -31,7 +31,8 @@ Friend Class Operations
     ''' <returns>Returns null (Nothing) because it does not parse any value at this stage.</returns>
     Friend Shared Function Cut(Optional ByVal document As Types.Document = Nothing) As String
         If document Is Nothing Then document = Handler.Current()
-        If Not document Is Nothing Then
+        ' With nothing selected there is nothing to cut, and the clipboard takes no empty text.
+        If Not document Is Nothing AndAlso document.Scintilla.Selection.Length > 0 Then
             ' The text is copied before the selection is cleared. Swapping these two lines would
             ' leave nothing to copy.
             Clipboard.SetText(document.Scintilla.Selection.Text, TextDataFormat.Text)
@@ -48,7 +49,7 @@ Friend Class Operations
     ''' <returns>Returns null (Nothing) because it does not parse any value at this stage.</returns>
     Friend Shared Function Copy(Optional ByVal document As Types.Document = Nothing) As String
         If document Is Nothing Then document = Handler.Current()
-        If Not document Is Nothing Then
+        If Not document Is Nothing AndAlso document.Scintilla.Selection.Length > 0 Then
             Clipboard.SetText(document.Scintilla.Selection.Text, TextDataFormat.Text)
         End If
         Return Nothing

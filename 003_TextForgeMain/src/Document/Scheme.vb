@@ -20,7 +20,7 @@ Friend Class Scheme
             Case ".html", ".htm", ".php"
                 Return "HTML"
             Case ".js", ".javascript"
-                Return ".js"
+                Return "JavaScript"
             Case ".mssql"
                 Return "MSSQL"
             Case ".pgsql", ".sql"

@@ -466,12 +466,12 @@ Namespace Forms
         Private Sub tbrDocument_ColumnWidth_TextChanged(sender As Object, e As EventArgs) Handles tbrDocument_ColumnWidth.TextChanged
             ' Val reads the leading number and ignores the rest, so "12abc" gives 12 and "" gives
             ' 0. CInt then rounds half to even: "2.6" becomes 3 and is stored, while "2.5" becomes
-            ' 2 and is ignored. A value beyond the Integer range makes CInt throw
-            ' OverflowException.
-            Dim i As Integer = CInt(Val(tbrDocument_ColumnWidth.Text))
+            ' 2 and is ignored.
+            Dim value As Double = Val(tbrDocument_ColumnWidth.Text)
+            Dim i As Integer = If(value > Integer.MaxValue OrElse value < Integer.MinValue, 0, CInt(value))
 
-            ' Only widths above 2 are stored. Anything smaller, including an empty box, leaves the
-            ' previous ColumnWidth setting in place.
+            ' Only widths above 2 are stored. Anything smaller, including an empty box, or beyond
+            ' the Integer range leaves the previous ColumnWidth setting in place.
             If (i > 2) Then
                 Common.Settings.Main.Document.ColumnWidth = i
             End If

@@ -128,8 +128,9 @@ Namespace Core.Text
             Next
 
             If result.Length > 0 Then
-                ' Removes the trailing space after the last byte.
-                result = result.Substring(0, result.Length - 1)
+                ' Removes the trailing space after the last byte, and the CRLF after it when the
+                ' byte count is a multiple of wordWrapLimit.
+                result = result.TrimEnd(" "c, ControlChars.Cr, ControlChars.Lf)
             End If
 
             Return result
@@ -187,7 +188,7 @@ Namespace Core.Text
             Next
 
             If result.Length > 0 Then
-                result = result.Substring(0, result.Length - 1)
+                result = result.TrimEnd(" "c, ControlChars.Cr, ControlChars.Lf)
             End If
 
             Return result
