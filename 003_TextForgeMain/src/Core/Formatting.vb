@@ -176,7 +176,6 @@ Class Formatting
                         ' such passes the line is left at its current length.
                         failCount += 1
                         If failCount >= Main.Common.Settings.Main.Document.ColumnWidth Then
-                            failCount = 0
                             Exit Do
                         End If
                     End If
