@@ -1,14 +1,6 @@
-Imports VellaZa.Suite.FileSystem.Browser
-Imports TextForge.Common
-Imports TextForge.Components
-Imports TextForge.Main.Controls
 Imports TextForge.Main.Types
-Imports TextForge.Plugins
-Imports TextForge.Schemata
-Imports ScintillaNet.Enums
 Imports System.ComponentModel
 Imports System.Runtime.InteropServices
-Imports PropertySet = VellaZa.Suite.FileSystem.Browser.PropertySet
 Imports VellaZa.Update
 
 Namespace Forms
