@@ -118,8 +118,8 @@ Namespace Forms
         Private Sub mnuFile_SaveAs_Click(sender As Object, e As EventArgs) Handles mnuFile_SaveAs.Click
             ' Save runs only when SaveAs reports success. Both receive Nothing rather than
             ' DocumentUnderMouse, so the tab under the mouse plays no part here.
-            If (Handler.SaveAs(CType(Nothing, Types.Document))) Then
-                Handler.Save(CType(Nothing, Types.Document))
+            If (Handler.SaveAs(Nothing)) Then
+                Handler.Save(Nothing)
             End If
         End Sub
 
@@ -130,7 +130,7 @@ Namespace Forms
             ' is not something we already know so we cannot give it a try - we will have to
             ' force the copy :)
 
-            If (Not Handler.SaveCopy(CType(Nothing, Types.Document))) Then
+            If (Not Handler.SaveCopy(Nothing)) Then
                 Gui.Status("There was an error saving a copy of the document.")
             End If
         End Sub
