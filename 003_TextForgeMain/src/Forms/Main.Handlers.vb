@@ -414,19 +414,19 @@ Namespace Forms
         End Sub
 
         Private Sub mnuHelp_OnTheWeb_TextForgeSupport_Click(sender As Object, e As EventArgs) Handles mnuHelp_OnTheWeb_TextForgeSupport.Click
-            VellaZa.Suite.FileSystem.General.LaunchBrowser("http://software.vendor.example/support.php?id=textforge")
+            VellaZa.Suite.FileSystem.General.LaunchBrowser(Locations.Web.Support)
         End Sub
 
         Private Sub mnuHelp_OnTheWeb_TextForge_Click(sender As Object, e As EventArgs) Handles mnuHelp_OnTheWeb_TextForge.Click
-            VellaZa.Suite.FileSystem.General.LaunchBrowser("http://software.vendor.example/?id=textforge")
+            VellaZa.Suite.FileSystem.General.LaunchBrowser(Locations.Web.Application)
         End Sub
 
         Private Sub mnuHelp_OnTheWeb_Author_Click(sender As Object, e As EventArgs) Handles mnuHelp_OnTheWeb_Author.Click
-            VellaZa.Suite.FileSystem.General.LaunchBrowser("http://www.vendor.example")
+            VellaZa.Suite.FileSystem.General.LaunchBrowser(Locations.Web.Publisher)
         End Sub
 
         Private Sub mnuHelp_OnTheWeb_MoreSoftware_Click(sender As Object, e As EventArgs) Handles mnuHelp_OnTheWeb_MoreSoftware.Click
-            VellaZa.Suite.FileSystem.General.LaunchBrowser("http://software.vendor.example")
+            VellaZa.Suite.FileSystem.General.LaunchBrowser(Locations.Web.Software)
         End Sub
 
         Private Sub mnuHelp_About_Click(sender As Object, e As EventArgs) Handles mnuHelp_About.Click
