@@ -32,7 +32,6 @@ Class Formatting
         If text Is Nothing Then Return Nothing
 
         Dim lines() As String = Engine.SplitAndClean(text)
-        Dim maxPos As Integer = Main.Common.Settings.Main.Document.ColumnWidth
 
         Dim newLine As String = ""
         Dim line As String = ""
@@ -74,7 +73,6 @@ Class Formatting
         text = JustifyLeft(text)
 
         Dim lines() As String = Engine.SplitAndClean(text)
-        Dim maxPos As Integer = Main.Common.Settings.Main.Document.ColumnWidth
 
         Dim newLine As String = ""
         Dim line As String = ""
@@ -106,7 +104,6 @@ Class Formatting
         text = JustifyLeft(text)
 
         Dim lines() As String = Engine.SplitAndClean(text)
-        Dim maxPos As Integer = Main.Common.Settings.Main.Document.ColumnWidth
 
         Dim newLine As String = ""
         Dim line As String = ""
@@ -202,7 +199,6 @@ Class Formatting
         If text Is Nothing Then Return Nothing
 
         Dim lines() As String = Engine.SplitAndClean(text)
-        Dim maxPos As Integer = Main.Common.Settings.Main.Document.ColumnWidth
 
         Dim newLine As String = ""
 
@@ -242,7 +238,6 @@ Class Formatting
         If text Is Nothing Then Return Nothing
 
         Dim lines() As String = Engine.SplitAndClean(text)
-        Dim maxPos As Integer = Main.Common.Settings.Main.Document.ColumnWidth
 
         Dim newLine As String = ""
 
@@ -272,11 +267,8 @@ Class Formatting
                     If line.StartsWith(char2Remove) Then
                         If line.Length > 0 Then line = line.Substring(1)
                         If char2Remove = vbTab Then Exit For
-                    Else
-                        line = line
                     End If
                 Else
-                    line = line
                     Exit For
                 End If
             Next
@@ -298,7 +290,6 @@ Class Formatting
         If text Is Nothing Then Return text
 
         Dim lines() As String = Engine.SplitAndClean(text)
-        Dim maxPos As Integer = Main.Common.Settings.Main.Document.ColumnWidth
 
         Dim newText As String = ""
         Dim lineCount As Integer
@@ -358,8 +349,6 @@ Class Formatting
         If text.Length = 0 Then Return ""
 
         Dim lines() As String = Engine.SplitAndClean(text)
-        Dim maxPos As Integer = Main.Common.Settings.Main.Document.ColumnWidth
-        Dim line As String = ""
         Dim newLine As String = ""
 
         For c As Integer = lines.Length - 1 To 0 Step -1
