@@ -124,14 +124,14 @@ Public Class WindowTests
             Ui.Editor.Select(1, 2)
             Ui.Pump()
 
-            Assert.Equal("Selected Length: 2", main.tssLongestLine.Text)
+            Assert.Equal("Selected Length: 2", main.tssSelectionLength.Text)
             Assert.Equal("Line Length: 4", main.tssLineLength.Text)
 
             Ui.Editor.Select(7, 0)
             Ui.Editor.Invalidate()
             Ui.Pump()
             Assert.Equal("Line Length: 2", main.tssLineLength.Text)
-            Assert.Equal("Selected Length: 0", main.tssLongestLine.Text)
+            Assert.Equal("Selected Length: 0", main.tssSelectionLength.Text)
         End Using
     End Sub
 

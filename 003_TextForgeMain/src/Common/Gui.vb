@@ -22,7 +22,7 @@ Namespace Common
                 ' only some labels.
                 If Not generalText Is Nothing Then Forms.Main.tssGeneral.Text = generalText
                 If Not lineLength Is Nothing Then Forms.Main.tssLineLength.Text = "Line Length: " & lineLength
-                If Not selectionLength Is Nothing Then Forms.Main.tssLongestLine.Text = selectionLength
+                If Not selectionLength Is Nothing Then Forms.Main.tssSelectionLength.Text = selectionLength
 
             Else
 

@@ -13,7 +13,7 @@ Partial Class Main
         Me.tssGeneral = New System.Windows.Forms.ToolStripStatusLabel()
         Me.tssClipboardMode = New System.Windows.Forms.ToolStripStatusLabel()
         Me.tssLineLength = New System.Windows.Forms.ToolStripStatusLabel()
-        Me.tssLongestLine = New System.Windows.Forms.ToolStripStatusLabel()
+        Me.tssSelectionLength = New System.Windows.Forms.ToolStripStatusLabel()
         Me.tabDocuments = New System.Windows.Forms.TabControl()
         Me.ctxDocuments = New System.Windows.Forms.ContextMenuStrip(Me.components)
         Me.ctxDocuments_Filename = New System.Windows.Forms.ToolStripMenuItem()
@@ -180,7 +180,7 @@ Partial Class Main
         'StatusStrip1
         '
         Me.StatusStrip1.Dock = System.Windows.Forms.DockStyle.None
-        Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tssGeneral, Me.tssClipboardMode, Me.tssLineLength, Me.tssLongestLine})
+        Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tssGeneral, Me.tssClipboardMode, Me.tssLineLength, Me.tssSelectionLength})
         Me.StatusStrip1.Location = New System.Drawing.Point(0, 0)
         Me.StatusStrip1.Name = "StatusStrip1"
         Me.StatusStrip1.Size = New System.Drawing.Size(746, 25)
@@ -216,12 +216,12 @@ Partial Class Main
         Me.tssLineLength.Size = New System.Drawing.Size(101, 20)
         Me.tssLineLength.Text = "Line Length: 0"
         '
-        'tssLongestLine
+        'tssSelectionLength
         '
-        Me.tssLongestLine.Image = My.Resources.Resources.selection
-        Me.tssLongestLine.Name = "tssLongestLine"
-        Me.tssLongestLine.Size = New System.Drawing.Size(119, 20)
-        Me.tssLongestLine.Text = "Selected Length: 0"
+        Me.tssSelectionLength.Image = My.Resources.Resources.selection
+        Me.tssSelectionLength.Name = "tssSelectionLength"
+        Me.tssSelectionLength.Size = New System.Drawing.Size(119, 20)
+        Me.tssSelectionLength.Text = "Selected Length: 0"
         '
         'tabDocuments
         '

@@ -27,7 +27,7 @@ Partial Class Main
     Friend WithEvents mnuText_Paragraph_JustifyFill As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents mnuText_Paragraph_JustifyCentre As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tssGeneral As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents tssLongestLine As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents tssSelectionLength As System.Windows.Forms.ToolStripStatusLabel
     Friend WithEvents tbrDocument As System.Windows.Forms.ToolStrip
     Friend WithEvents tbrDocument_ColumnWidthLabel As System.Windows.Forms.ToolStripLabel
     Friend WithEvents tbrDocument_ColumnWidth As System.Windows.Forms.ToolStripTextBox
